@@ -1,0 +1,59 @@
+Partial Public Class frmParams
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents cbCode39FA As System.Windows.Forms.ComboBox
+    Friend WithEvents lbltitle2 As System.Windows.Forms.Label
+    Friend WithEvents cbCode39 As System.Windows.Forms.ComboBox
+    Friend WithEvents lbltitle1 As System.Windows.Forms.Label
+    Friend WithEvents cbCode39CD As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents cbEANUPCAddonRedundancy As System.Windows.Forms.ComboBox
+    Friend WithEvents cbEANUPCAddon As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cbEANUPCConvertE_to_A As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cbEANUPC As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cbCode39TCD As System.Windows.Forms.ComboBox
+    Friend WithEvents cbEANUPCConvert8_to_13type As System.Windows.Forms.ComboBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents cbEANUPCConvert8_to_13 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents cbEANUPCACheckDigit As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents cbEANUPCEpreamble As System.Windows.Forms.ComboBox
+    Friend WithEvents cbEANUPCApreamble As System.Windows.Forms.ComboBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents cbEANUPCECheckDigit As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents cbI2of5TCD As System.Windows.Forms.ComboBox
+    Friend WithEvents cbI2of5CD As System.Windows.Forms.ComboBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents cbI2of5 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents cbI2of5Length2 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbI2of5Length1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents cbIND2of5Length2 As System.Windows.Forms.ComboBox
+    Friend WithEvents cbIND2of5Length1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents cbIND2of5 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents cbI2of5Convert_to_EAN13 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents cbRSSCode As System.Windows.Forms.ComboBox
+
+End Class
