@@ -29,7 +29,7 @@ Module Common
     ''' <summary>
     ''' The first two characters of the system folder path give the system drive, for example "C:".
     ''' </summary>
-    Public topdir As String = Environment.GetFolderPath(Environment.SpecialFolder.System).Substring(0, 2) & "\" & My.Application.Info.CompanyName.ToString & "\" & My.Application.Info.ProductName.ToString
+    Public topdir As String = Left(Environment.GetFolderPath(Environment.SpecialFolder.System), 2) & "\" & My.Application.Info.CompanyName.ToString & "\" & My.Application.Info.ProductName.ToString
 
     Public CloneRunning As Boolean = False
     Public CommsAbort As Boolean = False

@@ -91,7 +91,7 @@ Module XLS
                         ' With StoreDTS, each line holds the barcode and the scan time separated
                         ' by the unit separator (0x1F). A line that does not split into exactly
                         ' two parts leaves its row empty.
-                        Dim splitLine() As String = lines(i).Split(ControlChars.Us)
+                        Dim splitLine() As String = lines(i).Split(Chr(31))
                         If splitLine.Length = 2 Then
                             xlWorkSheet1.Cells(i + 1, 1).Value = splitLine(0).ToString.Replace("'", "''")
                             ' The scan time is stored as text, not as a date.
