@@ -114,7 +114,7 @@ Public Class frmMain
 
     Private Sub ParamsToolStripButton1_Click(sender As Object, e As EventArgs) Handles ParamsToolStripButton1.Click
         Try
-            Using f As New frmParams
+            Using f As frmParams = frmParams
                 With f
                     .ShowDialog()
                 End With

@@ -36,7 +36,7 @@ Partial Public Class frmParams
         filebuf = filebuf & ("37,Convert EAN8 to EAN13 Type,") & ToHex(cbEANUPCConvert8_to_13type.SelectedIndex) & vbCrLf
         filebuf = filebuf & ("29,Convert UPC E to A,") & ToHex(cbEANUPCConvertE_to_A.SelectedIndex) & vbCrLf
         filebuf = filebuf & ("2c,Send UPC E Check Digit,") & ToHex(cbEANUPCECheckDigit.SelectedIndex) & vbCrLf
-        filebuf = filebuf & ("25,UPCE_ Preamble,") & ToHex(cbEANUPCApreamble.SelectedIndex) & vbCrLf
+        filebuf = filebuf & ("25,UPCE_ Preamble,") & ToHex(cbEANUPCEpreamble.SelectedIndex) & vbCrLf
         filebuf = filebuf & ("2f,EAN/UPC Security Level,") & ToHex(cbEANUPCSecurityLevel.SelectedIndex) & vbCrLf
         ' Index 0 is saved as 01.
         filebuf = filebuf & ("1e,Good Decode LED On Time,") & ToHex(cbGoodDecodeLEDOnTime.SelectedIndex + 1) & vbCrLf

@@ -22,7 +22,7 @@ Partial Public Class frmParams
         End Try
     End Sub
 
-    Private Sub frmParams_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+    Private Sub frmParams_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         Try
             ' Closing is refused while cmdFinish is disabled, which happens only inside
             ' ReadOPNParameters, so the form cannot close in the middle of a scanner read.
@@ -32,7 +32,7 @@ Partial Public Class frmParams
         End Try
     End Sub
 
-    Private Sub frmParams_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frmParams_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Try
             LoadSymbologyCombos()
             LoadDeviceCombos()
@@ -342,7 +342,7 @@ Partial Public Class frmParams
     ''' The read happens in Shown, which follows Load, so the combos already hold their items when
     ''' SelectedIndex is set.
     ''' </summary>
-    Private Sub frmParams_Shown(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frmParams_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         On Error Resume Next
         ReadOPNParameters()
     End Sub
