@@ -22,8 +22,8 @@ Namespace Opticon
         Private Shared port As String
 
         Public Shared Function Init(ByVal nComPort As Integer) As Integer
-            port = UsbBus.DeviceFiles().FirstOrDefault(Function(f) If(UsbBus.ReadDevice(f), New List(Of String())).
-                Any(Function(p) p(0) = "Caption" AndAlso p(1).Trim().EndsWith("(COM" & nComPort & ")")))
+            port = UsbBus.DeviceFiles().FirstOrDefault(Function(f) If(UsbBus.Value(If(UsbBus.ReadDevice(f), New List(Of String())), "Caption"), "").
+                Trim().EndsWith("(COM" & nComPort & ")"))
             Return If(port Is Nothing, COMMUNICATIONS_ERROR, 0)
         End Function
 
@@ -150,7 +150,7 @@ Namespace Opticon
         Private Shared Function Store(ByVal name As String, ByVal text As String) As Integer
             Dim lines As List(Of String()) = Memory()
             If lines Is Nothing Then Return COMMUNICATIONS_ERROR
-            Dim line As String() = lines.FirstOrDefault(Function(p) p(0) = name)
+            Dim line As String() = UsbBus.Line(lines, name)
             If line Is Nothing Then lines.Add(New String() {name, text}) Else line(1) = text
             UsbBus.WriteDevice(port, lines)
             Return 0

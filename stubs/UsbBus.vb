@@ -25,9 +25,13 @@ Friend Module UsbBus
         File.WriteAllLines(path, lines.Select(Function(p) p(0) & "=" & p(1)), New Text.UTF8Encoding(False))
     End Sub
 
+    ' The name and value pair of a property, any case; Nothing where the device has none.
+    Function Line(ByVal lines As List(Of String()), ByVal name As String) As String()
+        Return lines.FirstOrDefault(Function(p) String.Equals(p(0), name, StringComparison.OrdinalIgnoreCase))
+    End Function
+
     Function Value(ByVal lines As List(Of String()), ByVal name As String) As String
-        Dim line As String() = lines.FirstOrDefault(Function(p) String.Equals(p(0), name, StringComparison.OrdinalIgnoreCase))
-        Return If(line Is Nothing, Nothing, line(1))
+        Return Line(lines, name)?(1)
     End Function
 
 End Module

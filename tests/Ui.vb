@@ -8,8 +8,8 @@ Imports System.Threading
 ''' </summary>
 Public NotInheritable Class Ui
     Private Shared ReadOnly work As New BlockingCollection(Of Action)()
-    Private Shared ReadOnly answers As New Queue(Of Action(Of Form))()
-    Private Shared ReadOnly ready As New Dictionary(Of Action(Of Form), Func(Of Form, Boolean))()
+    ' Each expected window: when it is ready for its step, and the step.
+    Private Shared ReadOnly answers As New Queue(Of Tuple(Of Func(Of Form, Boolean), Action(Of Form)))()
     Private Shared ReadOnly answered As New List(Of Form)()
     Public Shared Bus As String
     Private Shared failed As ExceptionDispatchInfo
@@ -54,26 +54,25 @@ Public NotInheritable Class Ui
 
     ' Each step answers the next modal window that opens; the windows open now are not answered.
     Public Shared Sub Expect(ByVal ParamArray steps() As Action(Of Form))
-        answered.Clear()
-        answered.AddRange(Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible))
         For Each s As Action(Of Form) In steps
-            answers.Enqueue(s)
+            Expect(Function(f) True, s)
         Next
     End Sub
 
     ' A step that waits until its window is ready for it.
     Public Shared Sub Expect(ByVal isReady As Func(Of Form, Boolean), ByVal [step] As Action(Of Form))
-        ready([step]) = isReady
-        Expect([step])
+        answered.Clear()
+        answered.AddRange(Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible))
+        answers.Enqueue(Tuple.Create(isReady, [step]))
     End Sub
 
     Private Shared Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         answered.RemoveAll(Function(f) Not f.Visible)
         If answers.Count = 0 Then Return
         Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f))
-        If top Is Nothing OrElse (ready.ContainsKey(answers.Peek()) AndAlso Not ready(answers.Peek())(top)) Then Return
+        If top Is Nothing OrElse Not answers.Peek().Item1(top) Then Return
         answered.Add(top)
-        Dim [step] As Action(Of Form) = answers.Dequeue()
+        Dim [step] As Action(Of Form) = answers.Dequeue().Item2
         top.BeginInvoke(New Action(Sub()
                                        Try
                                            [step](top)
