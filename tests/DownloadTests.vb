@@ -6,7 +6,7 @@ Public Class DownloadTests
 
     ' The history copies written since a moment.
     Private Shared Function History(ByVal since As Date) As String()
-        Return Directory.GetFiles("/OPN_DL/OPN_DL/HISTORY").Where(Function(f) IO.File.GetLastWriteTime(f) >= since).ToArray()
+        Return Directory.GetFiles(Path.Combine(topdir, "HISTORY")).Where(Function(f) IO.File.GetLastWriteTime(f) >= since).ToArray()
     End Function
 
     Private Shared Sub Connect(ByVal storeDTS As Boolean, ByVal clearData As Boolean)

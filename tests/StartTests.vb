@@ -1,7 +1,5 @@
 Public Class StartTests
 
-    Private Shared ReadOnly cfg As String = "/OPN_DL/OPN_DL/OPN_DL.cfg"
-
     Private Shared Sub Start()
         OPN_DL.My.Forms.frmMain.Show()
         Assert.Equal("Waiting for OPN...", OPN_DL.My.Forms.frmMain.lblStatus.Text)
@@ -15,13 +13,13 @@ Public Class StartTests
     <Fact>
     Public Sub FirstStartCreatesTheConfigWithDefaultsAndLaterStartsReadItBack()
         Ui.Run(Sub()
-                   IO.File.Delete(cfg)
+                   IO.File.Delete(Path.Combine(topdir, "OPN_DL.cfg"))
                    Dim shown As New List(Of String)
                    Ui.Expect(Ui.Press("OK", shown))
                    Start()
                    Quit()
                    Assert.Equal("Configuration Information", shown.Single())
-                   Assert.Equal(4110, New FileInfo(cfg).Length)
+                   Assert.Equal(4110, New FileInfo(Path.Combine(topdir, "OPN_DL.cfg")).Length)
 
                    config = New ConfigStructure()
                    Assert.True(ReadConfig())

@@ -4,7 +4,8 @@ Imports System.Threading
 
 ''' <summary>
 ''' Runs every test body on one UI thread, where the program's forms and My.Forms' default instances
-''' live, each with its own USB bus folder; answers the modal windows a test expects, in order.
+''' live, each with its own USB bus folder, in a working folder of the run's own that holds a config
+''' from the program's first start; answers the modal windows a test expects, in order.
 ''' </summary>
 Public NotInheritable Class Ui
     Private Shared ReadOnly work As New BlockingCollection(Of Action)()
@@ -15,6 +16,7 @@ Public NotInheritable Class Ui
     Private Shared failed As ExceptionDispatchInfo
 
     Shared Sub New()
+        topdir = Path.Combine(Path.GetTempPath(), "opn_dl_" & Guid.NewGuid().ToString("N"))
         Dim thread As New Thread(
             Sub()
                 Dim answerer As New Windows.Forms.Timer() With {.Interval = 100}
@@ -39,6 +41,10 @@ Public NotInheritable Class Ui
                          Bus = Path.Combine(Path.GetTempPath(), "opn_usb_" & Guid.NewGuid().ToString("N"))
                          Directory.CreateDirectory(Bus)
                          Environment.SetEnvironmentVariable("OPN_USB", Bus)
+                         If Not IO.File.Exists(Path.Combine(topdir, "OPN_DL.cfg")) Then
+                             Expect(Press("OK"))
+                             ReadConfig()
+                         End If
                          body()
                          If failed IsNot Nothing Then failed.Throw()
                          Assert.True(answers.Count = 0, answers.Count & " expected window(s) never opened")
