@@ -13,13 +13,14 @@ Public Class StartTests
     <Fact>
     Public Sub FirstStartCreatesTheConfigWithDefaultsAndLaterStartsReadItBack()
         Ui.Run(Sub()
-                   IO.File.Delete(Path.Combine(topdir, "OPN_DL.cfg"))
+                   Dim cfg As String = Path.Combine(topdir, "OPN_DL.cfg")
+                   IO.File.Delete(cfg)
                    Dim shown As New List(Of String)
                    Ui.Expect(Ui.Press("OK", shown))
                    Start()
                    Quit()
                    Assert.Equal("Configuration Information", shown.Single())
-                   Assert.Equal(4110, New FileInfo(Path.Combine(topdir, "OPN_DL.cfg")).Length)
+                   Assert.Equal(4110, New FileInfo(cfg).Length)
 
                    config = New ConfigStructure()
                    Assert.True(ReadConfig())
