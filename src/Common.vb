@@ -96,7 +96,6 @@ Module Common
                 End With
             Next
         Catch ex As Exception
-            WriteLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & ": " & ex.Message)
             MsgBox(ex.Message, MsgBoxStyle.Critical, System.Reflection.MethodInfo.GetCurrentMethod.Name & " Error")
         End Try
     End Sub
@@ -132,6 +131,9 @@ Module Common
         Catch ex As Exception
             WriteLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & ": " & ex.Message)
             MsgBox(ex.Message, MsgBoxStyle.Critical, System.Reflection.MethodInfo.GetCurrentMethod.Name & " Error")
+        Finally
+            ' Closes the config file even when FileGet failed, so it is not left open.
+            FileClose()
         End Try
     End Function
     Public Function WriteConfig() As Boolean
@@ -139,24 +141,28 @@ Module Common
             CreateFileWorkspace()
             Dim fn As String = topdir & "\" & My.Application.Info.AssemblyName & ".cfg"
             Dim ff As Integer = FreeFile()
+            Dim saved As Boolean = True
             Try
                 FileOpen(ff, fn, OpenMode.Random, OpenAccess.Default, OpenShare.Default, Len(config))
             Catch ex As Exception
                 MsgBox("Unable to Open/Create the configuration file." & vbCrLf & vbCrLf & ex.Message, vbCritical + vbOKOnly, "Configuration SAVE Error")
+                saved = False
             End Try
             Try
-                ' Each inner step shows its own message and swallows the error. WriteConfig still
-                ' returns True after a failed open, put or close.
+                ' Each inner step shows its own message and swallows the error. WriteConfig then
+                ' returns False after a failed open, put or close.
                 FilePut(ff, config, 1)
             Catch ex As Exception
                 MsgBox("Unable to write configuration to system configuration file." & vbCrLf & vbCrLf & ex.Message, vbCritical + vbOKOnly, "Configuration SAVE Error")
+                saved = False
             End Try
             Try
                 FileClose(ff)
             Catch ex As Exception
                 MsgBox("Unable to close the configuration file." & vbCrLf & vbCrLf & ex.Message, vbCritical + vbOKOnly, "Configuration SAVE Error")
+                saved = False
             End Try
-            Return True
+            Return saved
         Catch ex As Exception
             WriteLog(System.Reflection.MethodInfo.GetCurrentMethod.Name & ": " & ex.Message)
             MsgBox(ex.Message, MsgBoxStyle.Critical, System.Reflection.MethodInfo.GetCurrentMethod.Name & " Error")

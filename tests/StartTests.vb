@@ -28,6 +28,22 @@ Public Class StartTests
                    Assert.Equal({True, False, False}, {config.StoreDTS, config.ClearData, config.OverrideOPNVolume})
                    Assert.EndsWith("\EXPORT.TXT", config.ExportPath.Trim())
                    Assert.Equal(topdir & "\Parameters.opn", config.ParamsPath.Trim())
+
+                   ' A config that cannot be read is reported, even where no log can be written.
+                   Dim home As String = topdir
+                   topdir = Ui.Temp("nolog")
+                   Try
+                       Directory.CreateDirectory(topdir)
+                       IO.File.WriteAllText(Path.Combine(topdir, "LOGS"), "")
+                       IO.File.WriteAllText(Path.Combine(topdir, "OPN_DL.cfg"), "short")
+                       shown.Clear()
+                       Ui.Expect(Ui.Press("OK", shown), Ui.Press("OK", shown))
+                       Assert.False(ReadConfig())
+                       Assert.Equal({"WriteLog Error", "ReadConfig Error"}, shown)
+                   Finally
+                       topdir = home
+                       ReadConfig()
+                   End Try
                End Sub)
     End Sub
 
