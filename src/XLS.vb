@@ -68,7 +68,7 @@ Module XLS
 
                         End If
 
-                        xlWorkSheet1.Cells(i + 1, 1).Value = lines(i).ToString.Replace("'", "''")
+                        xlWorkSheet1.Cells(i + 1, 1).Value = lines(i).ToString
 
                     Else
                         If i = 1 Then
@@ -93,7 +93,7 @@ Module XLS
                         ' two parts leaves its row empty.
                         Dim splitLine() As String = lines(i).Split(Chr(31))
                         If splitLine.Length = 2 Then
-                            xlWorkSheet1.Cells(i + 1, 1).Value = splitLine(0).ToString.Replace("'", "''")
+                            xlWorkSheet1.Cells(i + 1, 1).Value = splitLine(0).ToString
                             ' The scan time is stored as text, not as a date.
                             xlWorkSheet1.Cells(i + 1, 2).Value = splitLine(1).ToString()
 

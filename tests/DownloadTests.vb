@@ -2,7 +2,7 @@ Imports OfficeOpenXml
 
 Public Class DownloadTests
 
-    Private Shared ReadOnly scans As String() = {"Barcode=5012345678900|2026-12-14 09:15:02", "Barcode=4006381333931|2026-12-14 09:15:40", "Barcode=ABC-1234|2026-12-14 09:16:11"}
+    Private Shared ReadOnly scans As String() = {"Barcode=5012345678900|2026-12-14 09:15:02", "Barcode=4006381333931|2026-12-14 09:15:40", "Barcode=ABC'1234|2026-12-14 09:16:11"}
 
     ' The history copies written since a moment.
     Private Shared Function History(ByVal since As Date) As String()
@@ -99,7 +99,7 @@ Public Class DownloadTests
                        Dim sheet As ExcelWorksheet = book.Workbook.Worksheets.Single()
                        Assert.Equal("OPN 104233", sheet.Name)
                        Assert.Equal({"Barcode", "Scan DateTime"}, {sheet.Cells(1, 1).Text, sheet.Cells(1, 2).Text})
-                       Assert.Equal({"5012345678900", "4006381333931", "ABC-1234"}, {sheet.Cells(2, 1).Text, sheet.Cells(3, 1).Text, sheet.Cells(4, 1).Text})
+                       Assert.Equal({"5012345678900", "4006381333931", "ABC'1234"}, {sheet.Cells(2, 1).Text, sheet.Cells(3, 1).Text, sheet.Cells(4, 1).Text})
                        Assert.Equal("12/14/2026 09:16:11", sheet.Cells(4, 2).Text)
                        Assert.Equal(4, sheet.Dimension.End.Row)
                    End Using
@@ -118,12 +118,12 @@ Public Class DownloadTests
                    Dim text As String = Ui.Temp("export.txt"), book As String = Ui.Temp("export.xlsx")
                    Ui.Expect(Ui.Choose(text))
                    DoComms()
-                   Assert.Equal("Barcode" & vbCrLf & "5012345678900" & vbCrLf & "4006381333931" & vbCrLf & "ABC-1234" & vbCrLf, IO.File.ReadAllText(text))
+                   Assert.Equal("Barcode" & vbCrLf & "5012345678900" & vbCrLf & "4006381333931" & vbCrLf & "ABC'1234" & vbCrLf, IO.File.ReadAllText(text))
                    Ui.Expect(Ui.Choose(book))
                    DoComms()
                    Using xl As New ExcelPackage(New FileInfo(book))
                        Dim sheet As ExcelWorksheet = xl.Workbook.Worksheets.Single()
-                       Assert.Equal({"Barcode", "5012345678900", "ABC-1234"}, {sheet.Cells(1, 1).Text, sheet.Cells(2, 1).Text, sheet.Cells(4, 1).Text})
+                       Assert.Equal({"Barcode", "5012345678900", "ABC'1234"}, {sheet.Cells(1, 1).Text, sheet.Cells(2, 1).Text, sheet.Cells(4, 1).Text})
                        Assert.Equal(1, sheet.Dimension.End.Column)
                    End Using
                End Sub)
