@@ -148,10 +148,11 @@ Partial Public Class frmParams
                     WriteConfig()
                     p = 0
                 End If
+            Else
+                ' Every other line is a device parameter. The override line is no parameter and
+                ' is never sent as key 255.
+                p = SetParam(param_name, param_value, 1)
             End If
-
-            ' This runs for every line, including the override line.
-            p = SetParam(param_name, param_value, 1)
 
             ' Under On Error Resume Next, only a nonzero SetParam result ends loading early. The
             ' form is still refreshed and re-enabled afterwards.
