@@ -95,6 +95,8 @@ Partial Public Class frmParams
     Private Sub ClearForm(ByVal Container As Control)
         On Error Resume Next
         'Resets all controls in form
+        ' The mask is put back as found, so a nested call does not lift it for the rest of this level.
+        Dim wasMasked As Boolean = mask
         mask = True
 
         Dim ctrl As Control
@@ -114,7 +116,7 @@ Partial Public Class frmParams
                 ClearForm(ctrl)
             End If
         Next ctrl
-        mask = False
+        mask = wasMasked
     End Sub
 #End Region
 
