@@ -29,8 +29,12 @@ Partial Public NotInheritable Class AboutBox1
 
             ' The build date is the last-modified time of the running .EXE, shown as
             ' day/month/year.
-            Dim sBuildDate As String = "Build : " & Format(FileDateTime(My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & ".EXE"), "dd/MM/yyyy")
-            If Err.Number <> 0 Then sBuildDate = "Build : <IDE>"
+            Dim sBuildDate As String
+            Try
+                sBuildDate = "Build : " & Format(FileDateTime(My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & ".EXE"), "dd/MM/yyyy")
+            Catch
+                sBuildDate = "Build : <IDE>"
+            End Try
             '
             Me.lblApplicationTitle.Text = ApplicationTitle
             Me.lblVersion.Text = String.Format("Version : {0}", My.Application.Info.Version.ToString) + Space(3) + sBuildDate
