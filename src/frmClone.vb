@@ -44,8 +44,8 @@ Public Class frmClone
 
         parameterrecords = Split(paramstring, vbCrLf)
         ' The loop leaves out the last split element, so with UBound 2 two records are written and
-        ' Maximum is 1. Increment stops at Maximum.
-        ProgressBar1.Maximum = UBound(parameterrecords) - 1
+        ' Maximum is 2: the bar is full only once the last record is written.
+        ProgressBar1.Maximum = UBound(parameterrecords)
         ProgressBar1.Value = 0
         ProgressBar1.Visible = True
         Application.DoEvents()
@@ -82,7 +82,8 @@ Public Class frmClone
             Application.DoEvents()
         Next
 
-        lblStatus.Text = "Complete. Please remove OPN."
+        ' errstr is set only when a write failed and programming was aborted.
+        lblStatus.Text = IIf(errstr = "", "Complete. Please remove OPN.", "Programming aborted. Please remove OPN.")
         Application.DoEvents()
 
         Err.Clear()
