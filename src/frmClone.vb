@@ -73,7 +73,7 @@ Public Class frmClone
 
             If result <> 0 Then
                 errstr = OPNErrNum2Str(result)
-                MsgBox("An error occurred whilst loading parameter '" & parameterrecordfields(0).ToString & ":" & parameterrecordfields(1).ToString & "' into the OPN." & vbCrLf _
+                MsgBox("An error occurred whilst loading parameter '" & parameterrecordfields(0) & ":" & parameterrecordfields(1) & "' into the OPN." & vbCrLf _
                         & vbCrLf & "Parameter loading aborted" & vbCrLf & vbCrLf & _
                         "OPN Error : " & errstr, MsgBoxStyle.Critical, Nothing)
                 Exit For
@@ -107,16 +107,16 @@ Public Class frmClone
     Private Function Hex2Double(ByVal strHex As String) As Double
         On Error Resume Next
         Dim i As Integer
-        Dim represent As Double
+        Dim value As Double
         Dim charpos As Integer
 
         ' Digits are read right to left, each times 16 to the power of its position: "1F" gives 15
         ' + 1*16 = 31. An empty string gives 0.
         For i = Len(strHex) To 1 Step -1
-            represent = represent + CInt("&H" & Mid(strHex, i, 1)) * 16 ^ charpos
+            value = value + CInt("&H" & Mid(strHex, i, 1)) * 16 ^ charpos
             charpos = charpos + 1
         Next i
-        Return represent
+        Return value
     End Function
 
     Private Sub frmClone_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing

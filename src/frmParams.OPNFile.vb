@@ -100,17 +100,17 @@ Partial Public Class frmParams
         On Error Resume Next
 
         Dim i As Long
-        Dim tmp() As String
-        Dim cmpName() As String
+        Dim lines() As String
+        Dim fields() As String
 
-        Dim param_name As Integer
+        Dim param_number As Integer
         Dim param_value(100) As Byte
 
         Dim p As Integer
         Dim errstr As String = ""
 
 
-        tmp = Split(filebuf, vbCrLf)
+        lines = Split(filebuf, vbCrLf)
 
         ' The controls stay disabled while parameters are sent, so settings cannot be edited or
         ' saved midway. DoEvents lets the disabled state paint before the loop blocks.
@@ -122,24 +122,24 @@ Partial Public Class frmParams
 
         ' Stops one short of UBound because a file ending in CRLF leaves an empty last piece. A
         ' last line without a trailing CRLF is skipped as well.
-        For i = LBound(tmp) To UBound(tmp) - 1
+        For i = LBound(lines) To UBound(lines) - 1
 
-            cmpName = Split(tmp(CInt(i)), ",")
+            fields = Split(lines(i), ",")
             ' Only the key and value fields are parsed. The value goes out as a one-element byte
             ' array, and the rest of param_value is never used.
-            param_name = CInt(Hex2Double(cmpName(0)))
-            param_value(0) = CByte(Hex2Double(cmpName(2)))
+            param_number = Hex2Double(fields(0))
+            param_value(0) = Hex2Double(fields(2))
 
             ' Key 255 is the volume override line. A value below 6 turns the override on, stores
             ' it in config and sends it as the Volume parameter (2). Config is written before the
             ' device is set.
-            If param_name = 255 Then
+            If param_number = 255 Then
                 If param_value(0) < 6 Then
                     config.OverrideOPNVolume = True
                     config.OverrideDefaultValue = param_value(0)
                     WriteConfig()
-                    param_name = 2
-                    p = SetParam(param_name, param_value, 1)
+                    param_number = 2
+                    p = SetParam(param_number, param_value, 1)
 
 
                 Else
@@ -151,7 +151,7 @@ Partial Public Class frmParams
             Else
                 ' Every other line is a device parameter. The override line is no parameter and
                 ' is never sent as key 255.
-                p = SetParam(param_name, param_value, 1)
+                p = SetParam(param_number, param_value, 1)
             End If
 
             ' Under On Error Resume Next, only a nonzero SetParam result ends loading early. The
@@ -159,7 +159,7 @@ Partial Public Class frmParams
             If p <> 0 Then
                 errstr = OPNErrNum2Str(p)
 
-                MsgBox("An error occurred whilst loading parameter '" + cmpName(0).ToString + ":" + cmpName(1).ToString + "' into the OPN." + vbCrLf + vbCrLf + "Parameter loading aborted" + vbCrLf + vbCrLf + "OPN Error : " + errstr, vbCritical)
+                MsgBox("An error occurred whilst loading parameter '" + fields(0) + ":" + fields(1) + "' into the OPN." + vbCrLf + vbCrLf + "Parameter loading aborted" + vbCrLf + vbCrLf + "OPN Error : " + errstr, vbCritical)
                 Exit For
             End If
 
@@ -191,7 +191,6 @@ Partial Public Class frmParams
         Dim i As Integer
         Dim X As Double
         Dim j As Integer
-        Hex2Double = 0 : i = 0
 
         For i = Len(strHex) To 1 Step -1
             X = X + CInt("&H" & Mid$(strHex, i, 1)) * 16 ^ j
