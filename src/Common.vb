@@ -29,7 +29,7 @@ Module Common
     ''' <summary>
     ''' The first two characters of the system folder path give the system drive, for example "C:".
     ''' </summary>
-    Public topdir As String = Left(Environment.GetFolderPath(Environment.SpecialFolder.System), 2) & "\" & My.Application.Info.CompanyName.ToString & "\" & My.Application.Info.ProductName.ToString
+    Public topdir As String = Left(Environment.GetFolderPath(Environment.SpecialFolder.System), 2) & "\" & My.Application.Info.CompanyName & "\" & My.Application.Info.ProductName
 
     Public CloneRunning As Boolean = False
     Public CommsAbort As Boolean = False
@@ -70,7 +70,7 @@ Module Common
             If Not My.Computer.FileSystem.DirectoryExists(topdir & "\" & "HISTORY") Then MkDir(topdir & "\" & "HISTORY")
             CreateFileWorkspace = True
         Catch ex As Exception
-            MsgBox("An error has ocurred whilst creating the " & My.Application.Info.ProductName.ToString & " working directories." & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf & "Please check your directory/file access permissions and try again.", MsgBoxStyle.Critical)
+            MsgBox("An error has ocurred whilst creating the " & My.Application.Info.ProductName & " working directories." & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf & "Please check your directory/file access permissions and try again.", MsgBoxStyle.Critical)
             CreateFileWorkspace = False
         End Try
     End Function

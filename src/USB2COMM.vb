@@ -147,7 +147,7 @@ Module USB2COMM
 
                     ' Adding 4 skips "(COM". Val gives 0 when no digits follow, and callers treat
                     ' that like no device (<= 0).
-                    iRetcode = Val(Mid(sCaption.ToString, iCOMstart + 4, iCOMend - (iCOMstart + 4)))
+                    iRetcode = Val(Mid(sCaption, iCOMstart + 4, iCOMend - (iCOMstart + 4)))
 
                     Return iRetcode
                 End If

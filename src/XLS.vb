@@ -37,8 +37,7 @@ Module XLS
 
             Using xlPackage1 As ExcelPackage = New ExcelPackage(fi)
 
-                Dim xlWorkSheet1 As ExcelWorksheet = Nothing
-                xlWorkSheet1 = xlPackage1.Workbook.Worksheets.Add(DeviceSerialNo)
+                Dim xlWorkSheet1 As ExcelWorksheet = xlPackage1.Workbook.Worksheets.Add(DeviceSerialNo)
 
                 ' Splitting on LF and then removing CR handles both CRLF and LF input.
                 Dim lines() As String = buf.Split(ControlChars.Lf)
@@ -68,7 +67,7 @@ Module XLS
 
                         End If
 
-                        xlWorkSheet1.Cells(i + 1, 1).Value = lines(i).ToString
+                        xlWorkSheet1.Cells(i + 1, 1).Value = lines(i)
 
                     Else
                         If i = 1 Then
@@ -93,9 +92,9 @@ Module XLS
                         ' two parts leaves its row empty.
                         Dim splitLine() As String = lines(i).Split(Chr(31))
                         If splitLine.Length = 2 Then
-                            xlWorkSheet1.Cells(i + 1, 1).Value = splitLine(0).ToString
+                            xlWorkSheet1.Cells(i + 1, 1).Value = splitLine(0)
                             ' The scan time is stored as text, not as a date.
-                            xlWorkSheet1.Cells(i + 1, 2).Value = splitLine(1).ToString()
+                            xlWorkSheet1.Cells(i + 1, 2).Value = splitLine(1)
 
                         End If
 

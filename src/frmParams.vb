@@ -356,7 +356,7 @@ Partial Public Class frmParams
         Dim strDevID As String = ""
         Dim lngProtVer As Integer
         ' Bounds 0 to 100 give 101 bytes. The buffer is reused by every GetParam call below.
-        Dim bytVal((100)) As Byte
+        Dim bytVal(100) As Byte
 
         mask = True
 
