@@ -114,8 +114,8 @@ Partial Public NotInheritable Class AboutBox1
 
     Private Sub AboutBox1_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Try
-            ' A visible Continue button marks the free copy. That copy gets the ticker and the
-            ' other copy gets the progress bar.
+            ' A visible Continue button marks the Help box, which gets the ticker; the splash at
+            ' start gets the progress bar.
             If (Me.cmdContinue.Visible) Then
                 '  setup ticker info
                 With Me.lblTicker
